@@ -1,6 +1,6 @@
 Imports System.IO
-Imports SharpCompress.Archive
-Imports SharpCompress.Reader
+Imports SharpCompress.Archives
+Imports SharpCompress.Readers
 
 Public Class Main
     Public myMod As String
@@ -409,7 +409,7 @@ Public Class Main
             archive = ArchiveFactory.Open(My.Settings.PApath + strDatFileName)
             ' ExtractFullPath keeps the archive's folder layout. That is why biographies.txt is
             ' read from main.dat\data\ under the working directory.
-            archive.ExtractAllEntries().WriteAllToDirectory(My.Settings.workingDirectory + strDatFileName + "\", SharpCompress.Common.ExtractOptions.ExtractFullPath)
+            archive.ExtractAllEntries().WriteAllToDirectory(My.Settings.workingDirectory + strDatFileName + "\", New SharpCompress.Common.ExtractionOptions With {.ExtractFullPath = True})
         Else
             debug("[ExtractFile " + strDatFileName + "] File not found")
         End If
