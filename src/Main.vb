@@ -6,14 +6,17 @@ Public Class Main
     Public myMod As String
 
     Private Sub appendToFile(ByVal fileName As String, ByVal strLine As String)
-        If Not System.IO.File.Exists(fileName) Then
-            System.IO.File.CreateText(fileName).Close()
-        End If
-        Dim mysw As New System.IO.StreamWriter(fileName, True)
-        mysw.WriteLine(strLine)
-        mysw.Close()
-        mysw.Dispose()
-        mysw = Nothing
+        ' The extraction tasks log at the same time as the form, and the file opens for one writer.
+        SyncLock Me
+            If Not System.IO.File.Exists(fileName) Then
+                System.IO.File.CreateText(fileName).Close()
+            End If
+            Dim mysw As New System.IO.StreamWriter(fileName, True)
+            mysw.WriteLine(strLine)
+            mysw.Close()
+            mysw.Dispose()
+            mysw = Nothing
+        End SyncLock
     End Sub
     Public debugging As Boolean = False
     Public Sub writeDebugLog(ByVal debugMsg As String)
@@ -82,9 +85,9 @@ Public Class Main
         debug("Add the items for " + curDir + " to node: " + curNode.Text)
 
         For Each dir As String In System.IO.Directory.GetDirectories(curDir)
-            ' InStrRev gives the 1-based position of the last backslash, and used as a 0-based
-            ' start it skips that backslash. "C:\a\mods" gives "mods".
-            Dim dirName As String = dir.Substring(InStrRev(dir, "\"))
+            ' InStrRev gives the 1-based position of the last separator, and used as a 0-based
+            ' start it skips that separator. "C:\a\mods" gives "mods"; Mono joins with "/".
+            Dim dirName As String = dir.Substring(InStrRev(dir.Replace("\", "/"), "/"))
             Dim dirNode As New TreeNode
             dirNode.Text = dirName
 
@@ -95,7 +98,7 @@ Public Class Main
         Next dir
 
         For Each file As String In System.IO.Directory.GetFiles(curDir)
-            Dim fileName As String = file.Substring(InStrRev(file, "\"))
+            Dim fileName As String = file.Substring(InStrRev(file.Replace("\", "/"), "/"))
             Dim dirNode As New TreeNode
             dirNode.Text = fileName
 
@@ -318,9 +321,10 @@ Public Class Main
     'Catching after-browse funtion
     Private Sub ofdPApath_FileOk(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ofdPApath.FileOk
         debug("Browsing completed. File selected: " + ofdPApath.FileName)
-        ' InStrRev is 1-based, so the trailing backslash is kept: "C:\Games\PA\Prison
-        ' Architect.exe" gives "C:\Games\PA\". File names are later appended directly to PApath.
-        txbPApath.Text = ofdPApath.FileName.Substring(0, InStrRev(ofdPApath.FileName, "\"))
+        ' InStrRev is 1-based, so the trailing separator is kept: "C:\Games\PA\Prison
+        ' Architect.exe" gives "C:\Games\PA\". Swapping backslashes for slashes also finds the "/"
+        ' that Mono's dialog uses. File names are later appended directly to PApath.
+        txbPApath.Text = ofdPApath.FileName.Substring(0, InStrRev(ofdPApath.FileName.Replace("\", "/"), "/"))
         debug("Parsed PA path: " + txbPApath.Text)
         My.Settings.PApath = txbPApath.Text
     End Sub
@@ -391,6 +395,7 @@ Public Class Main
             debug("Extraction completed")
 
             TreeView1.Nodes.Clear()
+            TreeView1.Nodes.Add(myMod)
             Call listModItems()
         Catch
             debug("Extraction failed:")
@@ -407,6 +412,7 @@ Public Class Main
             'Extract with overheaded timestamp
             Dim archive As IArchive
             archive = ArchiveFactory.Open(My.Settings.PApath + strDatFileName)
+            System.IO.Directory.CreateDirectory(My.Settings.workingDirectory + strDatFileName + "\")
             ' ExtractFullPath keeps the archive's folder layout. That is why biographies.txt is
             ' read from main.dat\data\ under the working directory.
             archive.ExtractAllEntries().WriteAllToDirectory(My.Settings.workingDirectory + strDatFileName + "\", New SharpCompress.Common.ExtractionOptions With {.ExtractFullPath = True})
