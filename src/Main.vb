@@ -330,6 +330,7 @@ Public Class Main
     End Sub
     'When clicked to extract
     Private Sub ExtractFiles(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtract.Click
+        btnExtract.Enabled = False
         Try
             Dim datCouter As Integer = 0
             debug("")
@@ -380,15 +381,17 @@ Public Class Main
             Next
             'Wait until every extraction task has completed
             For Each dataList In taskList
-                ' IsCompleted is also true for a faulted task, so a failed extraction advances the
-                ' bar like a successful one. DoEvents lets UI events, including further clicks,
-                ' run during the wait.
+                ' DoEvents lets UI events run during the wait; btnExtract stays disabled until the
+                ' extraction ends, so no second one starts.
                 While Not (dataList.IsCompleted)
                     Application.DoEvents()
                     System.Threading.Thread.Sleep(100)
                 End While
                 prbExtract.Value = prbExtract.Value + 1
             Next
+            ' IsCompleted is also true for a faulted task: a failed extraction is not recorded.
+            Dim failedTask As Task = taskList.FirstOrDefault(Function(t) t.IsFaulted)
+            If failedTask IsNot Nothing Then Throw failedTask.Exception.InnerException
             lblLastExtract.Text = Now.ToLongDateString + ", " + Now.ToLongTimeString
             My.Settings.lastExtractDateTime = lblLastExtract.Text
             prbExtract.Value = prbExtract.Value + 1
@@ -401,7 +404,10 @@ Public Class Main
             debug("Extraction failed:")
             debug("Error number: " + Err.Number.ToString)
             debug("Error message: " + Err.Description.ToString)
+            prbExtract.Value = 0
+            MsgBox("The extraction failed: " + Err.Description)
         End Try
+        btnExtract.Enabled = True
     End Sub
     'Oure Actual real Extractor
     Private Sub ExtractDataFile(ByVal strDatFileName As String)

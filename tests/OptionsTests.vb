@@ -48,6 +48,22 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub ExtractWithACorruptArchiveIsReportedAndNotRecorded()
+        Dim game = CopyGameFolder()
+        File.WriteAllText(Path.Combine(game, "broken.dat"), "PK" + ChrW(3) + ChrW(4) + "not an archive")
+        Settings.PApath = game + "/"
+        Dim main = ShowMain()
+
+        Using dialogs As New DialogAnswerer()
+            main.btnExtract.PerformClick()
+            Assert.Single(dialogs.Messages, Function(message) message.StartsWith("The extraction failed: "))
+        End Using
+
+        Assert.Equal("", main.lblLastExtract.Text)
+        Assert.Equal("", Settings.lastExtractDateTime)
+    End Sub
+
+    <Fact>
     Public Sub ModTabsAreRefusedUntilAnExtractionIsRecorded()
         Settings.PApath = CopyGameFolder() + "/"
         Dim main = ShowMain()
