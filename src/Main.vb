@@ -188,8 +188,9 @@ Public Class Main
         ' image does not stay on screen.
         If System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\Introversion\Prison Architect\mods\" & modName & "\thumbnail.png") Then
             fs = New FileStream(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\Introversion\Prison Architect\mods\" & modName & "\thumbnail.png", FileMode.Open, FileAccess.Read)
-            picModThumbnail.Image = Image.FromStream(fs)
-            Thumbnail.picModThumbnail.Image = Image.FromStream(fs)
+            ' The copies no longer need the stream once it is closed.
+            picModThumbnail.Image = New Bitmap(Image.FromStream(fs))
+            Thumbnail.picModThumbnail.Image = New Bitmap(picModThumbnail.Image)
             fs.Close()
             debug("Thumbnail images loaded")
         Else
