@@ -115,6 +115,7 @@ Public Class Main
         ' Prepare variable to read the text file
         Dim objReader As TextReader = New StreamReader(My.Settings.workingDirectory + "main.dat\data\biographies.txt")
         Dim dataStr As String = objReader.ReadToEnd()
+        objReader.Close()
 
         Dim arrDat As New List(Of String)
         Dim arrMod As New List(Of String)
@@ -423,6 +424,7 @@ Public Class Main
             ' ExtractFullPath keeps the archive's folder layout. That is why biographies.txt is
             ' read from main.dat\data\ under the working directory.
             archive.ExtractAllEntries().WriteAllToDirectory(My.Settings.workingDirectory + strDatFileName + "\", New SharpCompress.Common.ExtractionOptions With {.ExtractFullPath = True})
+            archive.Dispose()
         Else
             debug("[ExtractFile " + strDatFileName + "] File not found")
         End If
