@@ -59,7 +59,7 @@ Public Class Main
             ' With a count of 1, Split returns the whole lowercased argument as one element, so
             ' matching is on the complete argument.
             Dim argArray As String() = Split(LCase(arg), "=", 1)
-            Select Case argArray(0).ToString
+            Select Case argArray(0)
                 Case "?", "/?"
                     showParameters()
                 Case "debug", "/debug"
@@ -339,8 +339,8 @@ Public Class Main
             debug("List of files in " + My.Settings.PApath)
             debug("")
             For Each file As String In System.IO.Directory.GetFiles(My.Settings.PApath)
-                debug(file.ToString())
-                If file.ToString().Substring(Len(file.ToString()) - 4) = ".dat" Then
+                debug(file)
+                If file.Substring(Len(file) - 4) = ".dat" Then
                     debug("The last file is a .dat file and will be extracted")
                     datCouter = datCouter + 1
                 End If
@@ -355,12 +355,12 @@ Public Class Main
             Dim taskList As New List(Of Task)
             'Create list of task in for loop and syncro simultanious
             For Each file As String In System.IO.Directory.GetFiles(My.Settings.PApath)
-                If file.ToString().Substring(Len(file.ToString()) - 4) = ".dat" Then
+                If file.Substring(Len(file) - 4) = ".dat" Then
                     'First add message to the log file
-                    debug("Extracting " + file.ToString())
+                    debug("Extracting " + file)
                     ' Swapping backslashes for slashes keeps the length unchanged, so the position
                     ' found still indexes the original string.
-                    Dim tmpDatFileName As String = file.ToString().Substring(InStrRev(file.ToString.Replace("\", "/"), "/"))
+                    Dim tmpDatFileName As String = file.Substring(InStrRev(file.Replace("\", "/"), "/"))
                     'Second check if the path accessed
                     debug("Checking for " + My.Settings.workingDirectory + tmpDatFileName + "\")
                     If System.IO.Directory.Exists(My.Settings.workingDirectory + tmpDatFileName + "\") Then
@@ -405,7 +405,7 @@ Public Class Main
         Catch
             debug("Extraction failed:")
             debug("Error number: " + Err.Number.ToString)
-            debug("Error message: " + Err.Description.ToString)
+            debug("Error message: " + Err.Description)
             prbExtract.Value = 0
             MsgBox("The extraction failed: " + Err.Description)
         End Try
