@@ -91,8 +91,8 @@ Public Class Main
             Dim dirNode As New TreeNode
             dirNode.Text = dirName
 
-            Dim tmpIndex As Integer = curNode.Nodes.Add(dirNode)
-            Call listModItems(dir, curNode.Nodes(tmpIndex))
+            curNode.Nodes.Add(dirNode)
+            Call listModItems(dir, dirNode)
 
             debug("Adding to mod list: " + dirName)
         Next dir
@@ -377,8 +377,7 @@ Public Class Main
                     debug("Starting extraction of " + My.Settings.PApath + tmpDatFileName)
                     ' tmpDatFileName is declared inside the loop, so each lambda captures its own
                     ' copy and every task extracts the file it was started for.
-                    Dim tmpTask = Task.Factory.StartNew(Sub() Call Me.ExtractDataFile(tmpDatFileName))
-                    taskList.Add(tmpTask)
+                    taskList.Add(Task.Factory.StartNew(Sub() Call Me.ExtractDataFile(tmpDatFileName)))
                 End If
             Next
             'Wait until every extraction task has completed
