@@ -120,37 +120,37 @@ Public Class Main
         Dim arrDat As New List(Of String)
         Dim arrMod As New List(Of String)
 
-        Dim motherArray As String()
-        Dim subArray As String = ""
+        Dim dataLines As String()
+        Dim dataLine As String = ""
 
-        motherArray = Replace(Replace(dataStr, vbCr, vbLf), vbLf & vbLf, vbLf).Split(vbLf) ' Process the variable to replace all linebreak by a new array
+        dataLines = Replace(Replace(dataStr, vbCr, vbLf), vbLf & vbLf, vbLf).Split(vbLf) ' Process the variable to replace all linebreak by a new array
         Dim tmpString As String = ""
 
         Dim waitUntilEnd As Integer = 0
         Dim curArrayRow As Integer = -1
 
-        For Each subArray In motherArray
-            subArray = Replace(Replace(Replace(subArray, vbCrLf, ""), vbCr, ""), vbLf, "")
+        For Each dataLine In dataLines
+            dataLine = Replace(Replace(Replace(dataLine, vbCrLf, ""), vbCr, ""), vbLf, "")
             curArrayRow = curArrayRow + 1
 
             ' In Visual Basic an empty string compares equal to Nothing, so blank lines land in
             ' this empty branch and are skipped.
-            If subArray = Nothing Then
-            ElseIf subArray.Length > 0 Then
-                If subArray.Substring(0, 1) <> "#" Then
+            If dataLine = Nothing Then
+            ElseIf dataLine.Length > 0 Then
+                If dataLine.Substring(0, 1) <> "#" Then
                     ' waitUntilEnd tracks BEGIN/END nesting depth. A section is closed only when
                     ' the depth is back to 0 on a line ending in END. A line holding both BEGIN
                     ' and END counts as a whole one-line section.
-                    If subArray.Trim.StartsWith("BEGIN") Then
+                    If dataLine.Trim.StartsWith("BEGIN") Then
                         waitUntilEnd = waitUntilEnd + 1
                     End If
-                    If subArray.Trim.EndsWith("END") Then
+                    If dataLine.Trim.EndsWith("END") Then
                         waitUntilEnd = waitUntilEnd - 1
                     End If
-                    If subArray.Length > 1 Then
-                        tmpString = tmpString + subArray + vbCrLf
+                    If dataLine.Length > 1 Then
+                        tmpString = tmpString + dataLine + vbCrLf
                     End If
-                    If waitUntilEnd = 0 And subArray.Trim.EndsWith("END") And subArray.Length > 0 Then
+                    If waitUntilEnd = 0 And dataLine.Trim.EndsWith("END") And dataLine.Length > 0 Then
                         ' Removing one character drops only the LF of the final vbCrLf, so each
                         ' stored section still ends with a CR.
                         arrDat.Add(tmpString.Substring(0, tmpString.Length - 1))
@@ -159,7 +159,7 @@ Public Class Main
                 End If
             End If
 
-        Next subArray
+        Next dataLine
 
         ' Read through new array
         For Each ent As String In arrDat
@@ -334,7 +334,7 @@ Public Class Main
     Private Sub ExtractFiles(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtract.Click
         btnExtract.Enabled = False
         Try
-            Dim datCouter As Integer = 0
+            Dim datCounter As Integer = 0
             debug("")
             debug("List of files in " + My.Settings.PApath)
             debug("")
@@ -342,7 +342,7 @@ Public Class Main
                 debug(file)
                 If file.Substring(Len(file) - 4) = ".dat" Then
                     debug("The last file is a .dat file and will be extracted")
-                    datCouter = datCouter + 1
+                    datCounter = datCounter + 1
                 End If
             Next
             ' Support the asynchronous extraction
@@ -350,7 +350,7 @@ Public Class Main
             prbExtract.Minimum = 0
             ' Each .dat file takes two steps, one when its old folder is cleared and one when its
             ' task finishes, plus one final step. Three .dat files give a maximum of 7.
-            prbExtract.Maximum = 1 + datCouter * 2
+            prbExtract.Maximum = 1 + datCounter * 2
             prbExtract.Value = 0
             Dim taskList As New List(Of Task)
             'Create list of task in for loop and syncro simultanious
@@ -381,10 +381,10 @@ Public Class Main
                 End If
             Next
             'Wait until every extraction task has completed
-            For Each dataList In taskList
+            For Each extractionTask In taskList
                 ' DoEvents lets UI events run during the wait; btnExtract stays disabled until the
                 ' extraction ends, so no second one starts.
-                While Not (dataList.IsCompleted)
+                While Not (extractionTask.IsCompleted)
                     Application.DoEvents()
                     System.Threading.Thread.Sleep(100)
                 End While
